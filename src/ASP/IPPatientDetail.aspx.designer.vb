@@ -4,6 +4,7 @@ Imports System.Web.UI.HtmlControls
 Namespace ASP
 Public Class ip_ippatientdetail_aspx
     Inherits Global.IP_IPPatientDetail
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
