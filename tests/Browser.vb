@@ -10,10 +10,10 @@ Public Class Browser
 
     ''' <summary>Opens the page as a user who is not yet signed in: the session check sends the browser to the
     ''' sign-in stand-in, which returns it to the page; gives the page's HTML.</summary>
-    Public Shared Function SignedIn(url As String, userCode As String, Optional hoCode As String = "H1", Optional doCode As String = "D01") As (Browser As Browser, Html As String)
+    Public Shared Function SignedIn(url As String, userCode As String, Optional doCode As String = "D01") As (Browser As Browser, Html As String)
         Dim b As New Browser
         Dim signIn As String = b.Client.GetAsync(url).Result.Headers.Location.OriginalString
-        Dim back As Uri = b.Client.GetAsync(signIn & "&UserCode=" & userCode & "&UserName=Anita&HoCode=" & hoCode & "&DoCode=" & doCode).Result.Headers.Location
+        Dim back As Uri = b.Client.GetAsync(signIn & "&UserCode=" & userCode & "&UserName=Anita&HoCode=H1&DoCode=" & doCode).Result.Headers.Location
         Return (b, b.Client.GetStringAsync(back).Result)
     End Function
 
