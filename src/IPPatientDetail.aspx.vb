@@ -114,6 +114,7 @@ Partial Public Class IP_IPPatientDetail
                 lblid.InnerText = dtPatient.Rows(0).Item("PT_NO")
                 lblPatientName.InnerText = StrConv(dtPatient.Rows(0).Item("PTC_PTNAME"), VbStrConv.ProperCase)
                 lblname.InnerText = StrConv(dtPatient.Rows(0).Item("PTC_PTNAME"), VbStrConv.ProperCase)
+                If Not IsDBNull(dtPatient.Rows(0).Item("PTD_DOB")) Then name = Format(dtPatient.Rows(0).Item("PTD_DOB"), "dd/MM/yyyy")
                 lblPatientDob.InnerText = name
                 lblVisitDate.InnerText = Request.Item("AdmitDate")
 
@@ -167,8 +168,10 @@ Partial Public Class IP_IPPatientDetail
                 crtDoctor.Clear()
                 crtDoctor.Add("DoCode", "=", Request.Item("DoCode"), "")
                 doDoctor = objDoctor.Retrieve(crtDoctor).ElementAtOrDefault(0)
-                doMiscMessage = "Dr. " & doDoctor.DocName
-                If doDoctor.DocQualification <> "" Then doMiscMessage = doMiscMessage & ", " & doDoctor.DocQualification
+                If doDoctor IsNot Nothing Then
+                    doMiscMessage = "Dr. " & doDoctor.DocName
+                    If doDoctor.DocQualification <> "" Then doMiscMessage = doMiscMessage & ", " & doDoctor.DocQualification
+                End If
                 LblDocName.InnerText = doMiscMessage
                 lblPatientContact.InnerText = IIf(IsDBNull(dtPatient.Rows(0).Item("PTC_MOBILE")), "", "Contacts : " & dtPatient.Rows(0).Item("PTC_MOBILE"))
                 lblpatientInsurance.InnerText = IIf(IsDBNull(dtPatient.Rows(0).Item("PTC_INSURANCECOMPANY")), "", dtPatient.Rows(0).Item("PTC_INSURANCECOMPANY"))

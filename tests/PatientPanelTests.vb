@@ -6,6 +6,8 @@ Public Class PatientPanelTests
         Assert.Contains(">P001</div>", Browser.Element(html, "lblPatientId"))
         Assert.Contains(">Ravi Kumar</label>", Browser.Element(html, "lblname"))
         Assert.Contains(">Male/ 34Y 2M</div>", Browser.Element(html, "lblPatientAge"))
+        Assert.Contains(">05/10/1992</div>", Browser.Element(html, "lblPatientDob"))
+        Assert.Contains(">05/10/1992</label>", Browser.Element(html, "lbldob"))
         Assert.Contains(">Dr. ARUN MEHTA, MBBS, MD</div>", Browser.Element(html, "LblDocName"))
         Assert.Contains(">Contacts : 9876543210</div>", Browser.Element(html, "lblPatientContact"))
         Assert.Contains(">STAR HEALTH</div>", Browser.Element(html, "lblpatientInsurance"))
@@ -26,6 +28,7 @@ Public Class PatientPanelTests
         Dim html As String = Browser.SignedIn(Browser.PageUrl("P002", "IP002", "D02"), "NURSE1", doCode:="D02").Html
 
         Assert.Contains(">Female/ 61Y 5D</div>", Browser.Element(html, "lblPatientAge"))
+        Assert.Contains("id=""lblPatientDob"" class=""PSub""></div>", html)
         Assert.Contains(">Dr. SARA JOSEPH</div>", Browser.Element(html, "LblDocName"))
         Assert.Contains("id=""lblPatientContact"" class=""PSub""></div>", html)
         Assert.Contains(">Main Street</div>", Browser.Element(html, "lblPatientAddress"))
@@ -39,6 +42,18 @@ Public Class PatientPanelTests
 
         Dim neither As String = Browser.SignedIn(Browser.PageUrl("P002", "IP003", "D02"), "NURSE1").Html
         Assert.Null(Browser.Element(neither, "lblInsuranceSchemeStat"))
+    End Sub
+
+    <Theory>
+    <InlineData("&DoCode=DXX")>
+    <InlineData("")>
+    Public Sub UnknownOrMissingDoctor_LeavesOnlyTheDoctorEmpty(doCodeParameter As String)
+        Dim html As String = Browser.SignedIn(Browser.PageUrl("P001", "IP001").Replace("&DoCode=D01", doCodeParameter), "NURSE1").Html
+
+        Assert.Contains("id=""LblDocName"" class=""PSub""></div>", html)
+        Assert.Contains(">Contacts : 9876543210</div>", Browser.Element(html, "lblPatientContact"))
+        Assert.Contains(">Star Gold Plan</label>", Browser.Element(html, "lblInsuranceSchemeStat"))
+        Assert.Contains("$('img','#DivDialogTitle').click();", html)
     End Sub
 
     <Fact>

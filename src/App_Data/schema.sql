@@ -37,7 +37,8 @@ CREATE TABLE patients (
     ptc_lopin            text,
     ptalertremarks       text,
     occupation           text,
-    patientphoto         text
+    patientphoto         text,
+    ptd_dob              date
 );
 
 CREATE TABLE doctors (

@@ -9,7 +9,7 @@ Namespace Cylaza.Mediware.CAS.Core
             Using con As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("Default").ConnectionString)
                 Using cmd As New NpgsqlCommand(sql, con)
                     For i As Integer = 0 To values.Length - 1
-                        cmd.Parameters.AddWithValue("p" & i, values(i))
+                        cmd.Parameters.AddWithValue("p" & i, If(values(i), DBNull.Value))
                     Next
                     Using da As New NpgsqlDataAdapter(cmd)
                         da.Fill(dt)
