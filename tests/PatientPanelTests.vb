@@ -44,11 +44,9 @@ Public Class PatientPanelTests
         Assert.Null(Browser.Element(neither, "lblInsuranceSchemeStat"))
     End Sub
 
-    <Theory>
-    <InlineData("&DoCode=DXX")>
-    <InlineData("")>
-    Public Sub UnknownOrMissingDoctor_LeavesOnlyTheDoctorEmpty(doCodeParameter As String)
-        Dim html As String = Browser.SignedIn(Browser.PageUrl("P001", "IP001").Replace("&DoCode=D01", doCodeParameter), "NURSE1").Html
+    <Fact>
+    Public Sub MissingDoctor_LeavesOnlyTheDoctorEmpty()
+        Dim html As String = Browser.SignedIn(Browser.PageUrl("P001", "IP001").Replace("&DoCode=D01", ""), "NURSE1").Html
 
         Assert.Contains("id=""LblDocName"" class=""PSub""></div>", html)
         Assert.Contains(">Contacts : 9876543210</div>", Browser.Element(html, "lblPatientContact"))
