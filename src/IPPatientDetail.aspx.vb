@@ -90,7 +90,7 @@ Partial Public Class IP_IPPatientDetail
         Dim objDoctor As DoctorBLL
 
         Dim dt As DataTable
-        Dim doGenDoDo As DoctorSettingsDto
+        Dim doDoctorSettings As DoctorSettingsDto
 
         Dim hoSettings As New Cylaza.Mediware.CAS.Core.HospitalSettingsDto
         Dim objSettings As New Cylaza.Mediware.CAS.Domain.SettingsBLL
@@ -243,10 +243,10 @@ Partial Public Class IP_IPPatientDetail
                 End If
             End If
 
-            doGenDoDo = New DoctorSettingsDto
-            doGenDoDo = objSettings.GetDoctorSettings(Session("DoCode"))
+            doDoctorSettings = New DoctorSettingsDto
+            doDoctorSettings = objSettings.GetDoctorSettings(Session("DoCode"))
 
-            Select Case doGenDoDo.FixedConsultPanel
+            Select Case doDoctorSettings.FixedConsultPanel
                 Case 1   ''Patient Info Panel
                     RunScript("$('img','#DivDialogTitle').click();", True)
                 Case 2   ''Pinned Panel
