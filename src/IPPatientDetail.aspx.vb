@@ -265,7 +265,6 @@ Partial Public Class IP_IPPatientDetail
         Dim dt As New DataTable
         Dim RevisedAllergies As DataTable
         Dim sbHtml As StringBuilder
-        Dim doMiscMessage As Boolean
         Dim iCounter As Integer
         Dim doAllergies As String = ""
         sbHtml = New StringBuilder()
