@@ -106,7 +106,7 @@ Partial Public Class IP_IPPatientDetail
             Session("HospitalTime") = hoSettings.NursesBackDateEditInHours
             Dim Pat_No = Request.Item("pt_no")
             Dim Gender As String
-            Dim name As String
+            Dim labelText As String
 
             If Pat_No.Length > 0 Then
                 dtPatient = objPatBLL.GetPatientById(Pat_No.Trim, "", "", "", "")
@@ -114,13 +114,13 @@ Partial Public Class IP_IPPatientDetail
                 lblid.InnerText = dtPatient.Rows(0).Item("PT_NO")
                 lblPatientName.InnerText = StrConv(dtPatient.Rows(0).Item("PTC_PTNAME"), VbStrConv.ProperCase)
                 lblname.InnerText = StrConv(dtPatient.Rows(0).Item("PTC_PTNAME"), VbStrConv.ProperCase)
-                If Not IsDBNull(dtPatient.Rows(0).Item("PTD_DOB")) Then name = Format(dtPatient.Rows(0).Item("PTD_DOB"), "dd/MM/yyyy")
-                lblPatientDob.InnerText = name
+                If Not IsDBNull(dtPatient.Rows(0).Item("PTD_DOB")) Then labelText = Format(dtPatient.Rows(0).Item("PTD_DOB"), "dd/MM/yyyy")
+                lblPatientDob.InnerText = labelText
                 lblVisitDate.InnerText = Request.Item("AdmitDate")
 
-                lbldob.InnerText = name
+                lbldob.InnerText = labelText
 
-                name = ""
+                labelText = ""
 
                 'gender
                 Select Case dtPatient.Rows(0).Item("PTC_SEX")
@@ -136,33 +136,33 @@ Partial Public Class IP_IPPatientDetail
                         Gender = "Other"
                 End Select
 
-                name = Gender
-                If name <> "" Then
-                    name = name & "/ "
+                labelText = Gender
+                If labelText <> "" Then
+                    labelText = labelText & "/ "
                 End If
 
                 If dtPatient.Rows(0).Item("PTN_YEARAGE") > 0 Then
-                    name = name & dtPatient.Rows(0).Item("PTN_YEARAGE") & "Y"
+                    labelText = labelText & dtPatient.Rows(0).Item("PTN_YEARAGE") & "Y"
                 End If
 
                 If dtPatient.Rows(0).Item("PTN_MONTHAGE") > 0 Then
-                    If name <> "" Then
-                        name = name & " "
+                    If labelText <> "" Then
+                        labelText = labelText & " "
                     End If
 
-                    name = name & dtPatient.Rows(0).Item("PTN_MONTHAGE") & "M"
+                    labelText = labelText & dtPatient.Rows(0).Item("PTN_MONTHAGE") & "M"
                 End If
 
                 If dtPatient.Rows(0).Item("PTN_DAYAGE") > 0 Then
-                    If name <> "" Then
-                        name = name & " "
+                    If labelText <> "" Then
+                        labelText = labelText & " "
                     End If
 
-                    name = name & dtPatient.Rows(0).Item("PTN_DAYAGE") & "D"
+                    labelText = labelText & dtPatient.Rows(0).Item("PTN_DAYAGE") & "D"
                 End If
 
-                lblPatientAge.InnerText = name
-                lblAge.InnerText = name
+                lblPatientAge.InnerText = labelText
+                lblAge.InnerText = labelText
 
                 ''Consulting Doctor
                 crtDoctor.Clear()
@@ -176,31 +176,31 @@ Partial Public Class IP_IPPatientDetail
                 lblPatientContact.InnerText = IIf(IsDBNull(dtPatient.Rows(0).Item("PTC_MOBILE")), "", "Contacts : " & dtPatient.Rows(0).Item("PTC_MOBILE"))
                 lblpatientInsurance.InnerText = IIf(IsDBNull(dtPatient.Rows(0).Item("PTC_INSURANCECOMPANY")), "", dtPatient.Rows(0).Item("PTC_INSURANCECOMPANY"))
 
-                name = ""
+                labelText = ""
                 If Not IsDBNull(dtPatient.Rows(0).Item("PTC_LOADD1")) Then
-                    name = dtPatient.Rows(0).Item("PTC_LOADD1") & ", "
+                    labelText = dtPatient.Rows(0).Item("PTC_LOADD1") & ", "
                 End If
 
                 If Not IsDBNull(dtPatient.Rows(0).Item("PTC_LOADD2")) Then
-                    name = name & dtPatient.Rows(0).Item("PTC_LOADD2") & ", "
+                    labelText = labelText & dtPatient.Rows(0).Item("PTC_LOADD2") & ", "
                 End If
 
                 If Not IsDBNull(dtPatient.Rows(0).Item("PTC_LOADD3")) Then
-                    name = name & dtPatient.Rows(0).Item("PTC_LOADD3") & ", "
+                    labelText = labelText & dtPatient.Rows(0).Item("PTC_LOADD3") & ", "
                 End If
 
                 If Not IsDBNull(dtPatient.Rows(0).Item("PTC_LOADD4")) Then
-                    name = name & dtPatient.Rows(0).Item("PTC_LOADD4") & ", "
+                    labelText = labelText & dtPatient.Rows(0).Item("PTC_LOADD4") & ", "
                 End If
 
                 If Not IsDBNull(dtPatient.Rows(0).Item("PTC_LOPIN")) Then
-                    name = name & dtPatient.Rows(0).Item("PTC_LOPIN") & ", "
+                    labelText = labelText & dtPatient.Rows(0).Item("PTC_LOPIN") & ", "
                 End If
 
-                name = name.Trim()
-                If name.Length > 0 Then name = StrConv(name.Substring(0, name.Length - 1), VbStrConv.ProperCase)
+                labelText = labelText.Trim()
+                If labelText.Length > 0 Then labelText = StrConv(labelText.Substring(0, labelText.Length - 1), VbStrConv.ProperCase)
 
-                lblPatientAddress.InnerText = name
+                lblPatientAddress.InnerText = labelText
                 DivRemarks.Style("display") = "none"
                 If Not IsDBNull(dtPatient.Rows(0).Item("PtAlertRemarks")) Then
                     txtRemarks.InnerText = StrConv(dtPatient.Rows(0).Item("PtAlertRemarks"), VbStrConv.ProperCase)
